@@ -43,6 +43,56 @@ Partial Public Class Main
     Friend WithEvents ListBox3 As System.Windows.Forms.ListBox
 
     ''' <summary>
+    ''' Fills the group arrays from Lines.txt in the program's folder, one entry a line, in file
+    ''' order. A line starting with a digit goes to "0-9", one starting with a letter to that letter's
+    ''' group whatever its case, and any other line to no group.
+    ''' </summary>
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim Groups As New Dictionary(Of Char, List(Of String))
+        Dim Digits As New List(Of String)
+        For Each Key As Char In "0123456789"
+            Groups(Key) = Digits
+        Next
+        For Each Key As Char In "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
+            Groups(Key) = New List(Of String)
+        Next
+
+        For Each Line As String In System.IO.File.ReadAllLines(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Lines.txt"))
+            If Line <> "" AndAlso Groups.ContainsKey(Char.ToUpperInvariant(Line(0))) Then
+                Groups(Char.ToUpperInvariant(Line(0))).Add(Line)
+            End If
+        Next
+
+        NullNineArray = Digits.ToArray()
+        AArray = Groups("A"c).ToArray()
+        BArray = Groups("B"c).ToArray()
+        CArray = Groups("C"c).ToArray()
+        DArray = Groups("D"c).ToArray()
+        EArray = Groups("E"c).ToArray()
+        FArray = Groups("F"c).ToArray()
+        GArray = Groups("G"c).ToArray()
+        HArray = Groups("H"c).ToArray()
+        IArray = Groups("I"c).ToArray()
+        JArray = Groups("J"c).ToArray()
+        KArray = Groups("K"c).ToArray()
+        LArray = Groups("L"c).ToArray()
+        MArray = Groups("M"c).ToArray()
+        NArray = Groups("N"c).ToArray()
+        OArray = Groups("O"c).ToArray()
+        PArray = Groups("P"c).ToArray()
+        QArray = Groups("Q"c).ToArray()
+        RArray = Groups("R"c).ToArray()
+        SArray = Groups("S"c).ToArray()
+        TArray = Groups("T"c).ToArray()
+        UArray = Groups("U"c).ToArray()
+        VArray = Groups("V"c).ToArray()
+        WArray = Groups("W"c).ToArray()
+        XArray = Groups("X"c).ToArray()
+        YArray = Groups("Y"c).ToArray()
+        ZArray = Groups("Z"c).ToArray()
+    End Sub
+
+    ''' <summary>
     ''' Replaces ListBox2's contents with the chosen group's entries and puts the entry count in
     ''' Label2. A selection that matches no key leaves both controls as they were.
     ''' </summary>
