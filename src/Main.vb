@@ -57,10 +57,9 @@ Partial Public Class Main
             Groups(Key) = New List(Of String)
         Next
 
+        Dim Group As List(Of String) = Nothing
         For Each Line As String In System.IO.File.ReadAllLines(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Lines.txt"))
-            If Line <> "" AndAlso Groups.ContainsKey(Char.ToUpperInvariant(Line(0))) Then
-                Groups(Char.ToUpperInvariant(Line(0))).Add(Line)
-            End If
+            If Line <> "" AndAlso Groups.TryGetValue(Char.ToUpperInvariant(Line(0)), Group) Then Group.Add(Line)
         Next
 
         NullNineArray = Digits.ToArray()
