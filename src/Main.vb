@@ -7,7 +7,7 @@ Partial Public Class Main
     ''' means changing both places. Each array must be assigned before its group is picked, because
     ''' its Length is read right away.
     ''' </summary>
-    Private NullNineArray() As String
+    Private ZeroToNineArray() As String
     Private AArray() As String
     Private BArray() As String
     Private CArray() As String
@@ -62,7 +62,7 @@ Partial Public Class Main
             If Line <> "" AndAlso Groups.TryGetValue(Char.ToUpperInvariant(Line(0)), Group) Then Group.Add(Line)
         Next
 
-        NullNineArray = Digits.ToArray()
+        ZeroToNineArray = Digits.ToArray()
         AArray = Groups("A"c).ToArray()
         BArray = Groups("B"c).ToArray()
         CArray = Groups("C"c).ToArray()
@@ -102,10 +102,10 @@ Partial Public Class Main
         ' item text exactly.
         If ListBox1.SelectedItem = "0-9" Then
             ListBox2.Items.Clear()
-            ListBox2.Items.AddRange(NullNineArray)
+            ListBox2.Items.AddRange(ZeroToNineArray)
             ' Length is an Integer and is converted to text when assigned, so Label2 shows only
             ' the number, such as "12".
-            Label2.Text = NullNineArray.Length
+            Label2.Text = ZeroToNineArray.Length
         ElseIf ListBox1.SelectedItem = "A" Then
             ListBox2.Items.Clear()
             Label2.Text = AArray.Length
@@ -241,7 +241,7 @@ Partial Public Class Main
         ' These keys must stay in step with the branches in ListBox1_SelectedIndexChanged, or
         ' search and listing will use different groups.
         If selectedItem = "0-9" Then
-            Return NullNineArray
+            Return ZeroToNineArray
         ElseIf selectedItem = "A" Then
             Return AArray
         ElseIf selectedItem = "B" Then
