@@ -96,8 +96,6 @@ Partial Public Class Main
     ''' Label2. A selection that matches no key leaves both controls as they were.
     ''' </summary>
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
-        Dim Lines As String = "Number of lines -"
-
         ' SelectedItem is an Object compared with a String, so each key must match the ListBox1
         ' item text exactly.
         If ListBox1.SelectedItem = "0-9" Then
